@@ -1,7 +1,14 @@
 Imports System.Text
 Public MustInherit Class clsSQLiteBase : Implements IDisposable
     ''' <summary>データソース</summary>
+    Private mstrDataSource As String
+    ''' <summary>データベース接続</summary>
+    Private mcon As Microsoft.Data.Sqlite.SqliteConnection
+    ''' <summary>実行中のトランザクション</summary>
+    Private mtrn As Microsoft.Data.Sqlite.SqliteTransaction
+    ''' <summary>データソース</summary>
     Public Sub New(ByVal pstrDataSource As String)
+        mstrDataSource = pstrDataSource
     End Sub
 #Region "classes2"
     ''' <summary>Dispose用フラグ</summary>
@@ -25,32 +32,89 @@ Public MustInherit Class clsSQLiteBase : Implements IDisposable
     ''' <summary>データベース接続をオープン</summary>
     ''' <returns>成否</returns>
     Protected Function MFOpen() As Boolean
+        Try
+            Dim csb As New Microsoft.Data.Sqlite.SqliteConnectionStringBuilder
+            ' ".\" のパスはこのOSの区切り文字に合わせる
+            csb.DataSource = mstrDataSource.Replace("\"c, IO.Path.DirectorySeparatorChar)
+            mcon = New Microsoft.Data.Sqlite.SqliteConnection(csb.ToString)
+            mcon.Open()
+            Return True
+        Catch ex As Exception
+            MFClose()
+            Return False
+        End Try
     End Function
     ''' <summary>データベース接続をクローズ</summary>
     ''' <returns>成否</returns>
     Protected Function MFClose() As Boolean
+        Try
+            If mcon IsNot Nothing Then mcon.Dispose()
+            Return True
+        Catch ex As Exception
+            Return False
+        Finally
+            mcon = Nothing
+        End Try
     End Function
     ''' <summary>クエリーの同期実行、SELECTクエリーを実行しorder順にDataTableに格納して返します</summary>
     ''' <param name="pclsSQL">SQL実行クラス</param>
     ''' <returns>結果テーブル</returns>
     Protected Function MFExecuteQueryAdapter(ByVal pclsSQL As clsSQLiteBase.clsSQL) As DataTable
-        Return New DataTable
+        Dim dtl As New DataTable
+        Using cmd As Microsoft.Data.Sqlite.SqliteCommand = LFCreateCommand(pclsSQL)
+            Using rdr As Microsoft.Data.Sqlite.SqliteDataReader = cmd.ExecuteReader()
+                dtl.Load(rdr)
+            End Using
+        End Using
+        Return dtl
+    End Function
+    ''' <summary>SQLとパラメータ("@" + キー)からコマンドを作成する</summary>
+    Private Function LFCreateCommand(ByVal pclsSQL As clsSQLiteBase.clsSQL) As Microsoft.Data.Sqlite.SqliteCommand
+        Dim cmd As Microsoft.Data.Sqlite.SqliteCommand = mcon.CreateCommand()
+        cmd.CommandText = pclsSQL.mstrSQL
+        cmd.Transaction = mtrn
+        For Each kvp As KeyValuePair(Of String, String) In pclsSQL.mdicParameter
+            cmd.Parameters.AddWithValue("@" & kvp.Key, kvp.Value)
+        Next
+        For Each kvp As KeyValuePair(Of String, Byte()) In pclsSQL.mdicParameterBlob
+            cmd.Parameters.AddWithValue("@" & kvp.Key, kvp.Value)
+        Next
+        Return cmd
     End Function
     ''' <summary>トランザクション開始</summary>
     ''' <returns>成否</returns>
     Protected Function MFBeginTransaction() As Boolean
+        Try
+            mtrn = mcon.BeginTransaction()
+            Return True
+        Catch ex As Exception
+            Return False
+        End Try
     End Function
     ''' <summary>トランザクション終了</summary>
     ''' <param name="pblnCommit">コミットの有無</param>
     ''' <returns>成否</returns>
     Protected Function MFEndTransaction(ByVal pblnCommit As Boolean) As Boolean
+        Try
+            If pblnCommit Then
+                mtrn.Commit()
+            Else
+                mtrn.Rollback()
+            End If
+            Return True
+        Catch ex As Exception
+            Return False
+        Finally
+            If mtrn IsNot Nothing Then mtrn.Dispose()
+            mtrn = Nothing
+        End Try
     End Function
 #Region "auto functions3"
     ''' <summary>選択SQL用クエリ実行を自動で行う</summary>
     ''' <param name="pclsSQL">SQL実行クラス</param>
     ''' <returns>結果テーブル</returns>
     Protected Function MFAutoExecuteQuery(ByVal pclsSQL As clsSQL) As DataTable
-        Return New DataTable
+        Return MFAutoExecuteQueryAdapter(pclsSQL)
     End Function
     ''' <summary>選択SQL用クエリ実行を自動で行う、ファイル番号順にソートして返す</summary>
     ''' <param name="pclsSQL">SQL実行クラス</param>
@@ -70,11 +134,37 @@ Public MustInherit Class clsSQLiteBase : Implements IDisposable
     ''' <param name="pcolSQL">SQL実行クラスの配列</param>
     ''' <returns>成否</returns>
     Protected Function MFAutoExecuteNonQueryTransaction(ByVal pcolSQL As Collections.ObjectModel.Collection(Of clsSQLiteBase.clsSQL)) As Boolean
+        If Not MFOpen() Then Return False
+        Dim blnResult As Boolean = MFBeginTransaction()
+        If blnResult Then
+            ' 1件でも失敗した場合はロールバック
+            blnResult = LFExecuteNonQuery(pcolSQL)
+            blnResult = MFEndTransaction(blnResult) AndAlso blnResult
+        End If
+        MFClose()
+        Return blnResult
     End Function
     ''' <summary>非選択SQL用トランザクションなしクエリ実行を自動で行う</summary>
     ''' <param name="pcolSQL">SQL実行クラスの配列</param>
     ''' <returns>成否</returns>
     Protected Function MFAutoExecuteNonQueryWithoutTransaction(ByVal pcolSQL As Collections.ObjectModel.Collection(Of clsSQLiteBase.clsSQL)) As Boolean
+        If Not MFOpen() Then Return False
+        Dim blnResult As Boolean = LFExecuteNonQuery(pcolSQL)
+        MFClose()
+        Return blnResult
+    End Function
+    ''' <summary>SQLを順に実行し、失敗した時点で False を返す</summary>
+    Private Function LFExecuteNonQuery(ByVal pcolSQL As Collections.ObjectModel.Collection(Of clsSQLiteBase.clsSQL)) As Boolean
+        Try
+            For Each cls As clsSQL In pcolSQL
+                Using cmd As Microsoft.Data.Sqlite.SqliteCommand = LFCreateCommand(cls)
+                    cmd.ExecuteNonQuery()
+                End Using
+            Next
+            Return True
+        Catch ex As Exception
+            Return False
+        End Try
     End Function
 #Region "ファイル操作"
     ''' <summary>アプリ実行ファイルをバイナリに変換する</summary>
@@ -281,6 +371,8 @@ Public MustInherit Class clsSQLiteBase : Implements IDisposable
         ' The unchecked value is the string "False"; mstrFalseValue and mstrTrueValue are not
         ' applied here.
         dgvcCheckBox.FalseValue = "False"
+        ' Boolean values, so that the bound table's column is Boolean and every grid shows the tick.
+        dgvcCheckBox.ValueType = GetType(Boolean)
 
         ' グリッドにコレクションを追加
         With pdgv

@@ -218,7 +218,7 @@ Public Class clsSQLiteStartupOrder
 
                 ' The CREATE statement is built from the same table info that defines the grid
                 ' columns, which keeps the database schema and the grid in step.
-                .mstrSQL = clsSQLiteStartupOrder.MFCreateTableSql(mclsTableInfoStartupOrder)
+                .mstrSQL = MFCreateTableSql(mclsTableInfoStartupOrder)
 
             End With
 
@@ -237,7 +237,7 @@ Public Class clsSQLiteStartupOrder
             ldtTableInfo = MFAutoExecuteQuery(lclsSQL)
         End If
 
-
+        Return True
     End Function
 
     ''' <summary>

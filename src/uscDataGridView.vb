@@ -26,7 +26,9 @@ Public Class uscDataGridView : Inherits DataGridView
 
     Private Sub evtScrollBar_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs)
         ' Whenever the grid hides the vertical scroll bar while the control is visible, it is
-        ' placed and shown again, so it stays visible.
+        ' placed and shown again, so it stays visible. Mono's grid hides it on every paint, so
+        ' there it is left to the grid, or showing it again would repaint without end.
+        If Type.GetType("Mono.Runtime") IsNot Nothing Then Exit Sub
         If Visible AndAlso Not Me.VerticalScrollBar.Visible Then
             ' The height works out to the client height minus 2, so 200 gives 198.
             Const mintScroolWidth As Integer = 20      '0:外枠線の太さ(２）とスクロールバー本体の幅
