@@ -792,7 +792,8 @@ Public Class frmMain
         clcRowData = Nothing
 
         '移動後の選択行を、初期行に選択する(移動した行が選択状態にする)
-        Me.dgvStartupOrder(Me.dgvStartupOrder.CurrentCell.ColumnIndex, pintRowChenge).Selected = True
+        Me.dgvStartupOrder.ClearSelection()
+        Me.dgvStartupOrder.Rows(pintRowChenge).Selected = True
     End Sub
 
     Private Sub LSSave(ByVal penmTab As enmTab)

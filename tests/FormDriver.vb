@@ -40,29 +40,49 @@ Friend Module FormDriver
         Return frm
     End Function
 
+    ''' <summary>The names in the main form's list, top to bottom.</summary>
+    Public Function Names(ByVal pfrm As frmMain) As String()
+        Return (From r As DataGridViewRow In pfrm.dgvStartupOrder.Rows Select CStr(r.Cells("Name").Value)).ToArray
+    End Function
+
     ''' <summary>When the next modal window opens (a dialog or a message box), hands it to the answer.</summary>
     Public Sub AnswerNextDialog(ByVal pactAnswer As Action(Of Form))
         Dim tmr As New Timer With {.Interval = 50}
         AddHandler tmr.Tick, Sub()
-                                 For Each frm As Form In Application.OpenForms
-                                     If frm.Modal AndAlso frm.Visible Then
-                                         tmr.Stop()
-                                         pactAnswer(frm)
-                                         Exit For
-                                     End If
-                                 Next
+                                 Dim frm As Form = Application.OpenForms.Cast(Of Form).LastOrDefault(Function(f) f.Modal AndAlso f.Visible)
+                                 If frm Is Nothing Then Exit Sub
+                                 tmr.Stop()
+                                 pactAnswer(frm)
                              End Sub
         tmr.Start()
     End Sub
 
-    ''' <summary>The text of a message box, and a click on its button with the given result.</summary>
+    ''' <summary>Answers a message box with the given button and returns its text.</summary>
     Public Function AnswerMessageBox(ByVal pfrm As Form, ByVal penmResult As DialogResult) As String
-        Dim strText As String = String.Join(" ", AllControls(pfrm).Where(Function(c) TypeOf c IsNot Button).Select(Function(c) c.Text)) & pfrm.Text
-        AllControls(pfrm).OfType(Of Button).First(Function(b) b.DialogResult = penmResult).PerformClick()
+        ' Mono's message box keeps its text in a field and its buttons set the form's result.
+        Dim strText As String = CStr(pfrm.GetType.GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(pfrm))
+        pfrm.DialogResult = penmResult
         Return strText
     End Function
 
-    Public Function AllControls(ByVal pctl As Control) As IEnumerable(Of Control)
-        Return pctl.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(AllControls(c)))
-    End Function
+    ''' <summary>Calls a control's protected event raiser, as the window system does for a user's input.</summary>
+    Public Sub Raise(ByVal pctl As Control, ByVal pstrMethod As String, ByVal pobjArgs As EventArgs)
+        pctl.GetType.GetMethod(pstrMethod, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance,
+                               Nothing, {pobjArgs.GetType}, Nothing).Invoke(pctl, {pobjArgs})
+    End Sub
+
+    ''' <summary>A mouse click (two for a double click) in the middle of a grid cell.</summary>
+    Public Sub ClickCell(ByVal pdgv As DataGridView, ByVal pintColumn As Integer, ByVal pintRow As Integer, Optional ByVal pintClicks As Integer = 1)
+        Dim rct As Drawing.Rectangle = pdgv.GetCellDisplayRectangle(pintColumn, pintRow, False)
+        Dim pnt As New Drawing.Point(rct.X + rct.Width \ 2, rct.Y + rct.Height \ 2)
+        ' The grid looks up the pointer for a double click.
+        Cursor.Position = pdgv.PointToScreen(pnt)
+        For intClick As Integer = 1 To pintClicks
+            Dim mea As New MouseEventArgs(MouseButtons.Left, intClick, pnt.X, pnt.Y, 0)
+            Raise(pdgv, "OnMouseDown", mea)
+            Raise(pdgv, "OnMouseUp", mea)
+            If intClick = 1 Then Raise(pdgv, "OnMouseClick", mea) Else Raise(pdgv, "OnDoubleClick", EventArgs.Empty)
+        Next
+        Pump(100)
+    End Sub
 End Module
