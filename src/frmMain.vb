@@ -234,7 +234,8 @@ Public Class frmMain
         Dim modeReportProgressMode As clsCommon.genmReportProgressMode = CType(Convert.ToInt32(e.UserState), clsCommon.genmReportProgressMode)
         Select Case modeReportProgressMode
             Case clsCommon.genmReportProgressMode.UpdateRowSelected
-                Me.dgvStartupOrder(0, e.ProgressPercentage).Selected = True
+                Me.dgvStartupOrder.ClearSelection()
+                Me.dgvStartupOrder.Rows(e.ProgressPercentage).Selected = True
             Case clsCommon.genmReportProgressMode.UpdateEndSecond
                 ' 9999 marks an unknown remaining time. It is sent right after each start, so
                 ' "Program", "None" and "NextButton" entries show "?".

@@ -32,8 +32,9 @@ Public Class frmSubAbout
             With Me.btnMail
                 If .Text <> String.Empty Then
                     ' The button caption is the address, so changing the caption changes where
-                    ' mail goes; an empty caption launches nothing.
-                    Call System.Diagnostics.Process.Start("mailto:" & .Text)
+                    ' mail goes; an empty caption launches nothing. Mono on Linux hands nothing to
+                    ' the desktop's opener itself, so there xdg-open is called.
+                    If Type.GetType("Mono.Runtime") Is Nothing Then Call System.Diagnostics.Process.Start("mailto:" & .Text) Else Call System.Diagnostics.Process.Start("xdg-open", "mailto:" & .Text)
                 End If
             End With
         Catch ex As Exception
@@ -51,9 +52,9 @@ Public Class frmSubAbout
         Try
             With Me.btnHomePage
                 If .Text <> String.Empty Then
-                    ' The caption is handed to the shell as it stands, so it must stay a full URL
-                    ' for the default browser to open it.
-                    Call System.Diagnostics.Process.Start(.Text)
+                    ' The caption is handed to the shell (under Mono to xdg-open) as it stands, so
+                    ' it must stay a full URL for the default browser to open it.
+                    If Type.GetType("Mono.Runtime") Is Nothing Then Call System.Diagnostics.Process.Start(.Text) Else Call System.Diagnostics.Process.Start("xdg-open", .Text)
                 End If
             End With
         Catch ex As Exception
