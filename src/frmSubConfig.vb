@@ -67,6 +67,12 @@ Public Class frmSubConfig
             End Select
 
             '待機解除設定
+            ' Mono draws no text in a right-aligned up-down box, so there the numbers go left.
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then
+                For Each nud As NumericUpDown In {Me.nudSecondSecond, Me.nudCpuMemSecondCpu, Me.nudCpuMemSecondMem, Me.nudCpuMemSecond}
+                    nud.TextAlign = HorizontalAlignment.Left
+                Next
+            End If
             '秒数を設定
             Me.nudSecondSecond.Text = "5"
             Me.nudCpuMemSecondCpu.Text = "30"
