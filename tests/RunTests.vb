@@ -75,21 +75,21 @@ Public Class RunTests
 
     <Fact>
     Public Sub CpuWaitStartsAgainWhenUsageGoesOverTheLimit()
-        Dim frm As frmMain = StartRun(Mark("A", "CpuSecond;60;2"), Mark("B", "None"))
+        Dim frm As frmMain = StartRun(Mark("A", "CpuSecond;60;3"), Mark("B", "None"))
         Assert.Equal("A", WaitForMarks(1))
         Dim sw As Stopwatch = Stopwatch.StartNew
-        ' Both cores busy for two seconds, starting one second into the two-second wait.
+        ' Every core busy for two and a half seconds, starting one second into the three-second wait.
         Pump(1000)
         Dim lstBusy As New List(Of Process)
         For intCore As Integer = 1 To Environment.ProcessorCount
             lstBusy.Add(Process.Start(New ProcessStartInfo("/bin/sh", "-c ""while :; do :; done""") With {.UseShellExecute = False}))
         Next
-        Pump(2000)
+        Pump(2500)
         Dim strDuringLoad As String = WaitForMarksNow()
         lstBusy.ForEach(Sub(p) p.Kill())
         Assert.Equal("A", strDuringLoad)
         Assert.Equal("A B", WaitForMarks(2))
-        Assert.InRange(sw.ElapsedMilliseconds, 4000, 9000)
+        Assert.InRange(sw.ElapsedMilliseconds, 5500, 12000)
         WaitUntilClosed(frm)
     End Sub
 
