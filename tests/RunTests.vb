@@ -6,7 +6,7 @@ Public Class RunTests
         Return Entry(pstrMark, "/bin/sh", "-c ""echo " & pstrMark & " &gt;&gt; order.txt""", pstrTaikiKaijo, pstrCheck)
     End Function
 
-    ''' <summary>The marks written so far, once the last expected one is there (or after 10 s).</summary>
+    ''' <summary>The marks written so far, once the last expected one is there (or after 10 s); for 0, at once.</summary>
     Private Shared Function WaitForMarks(ByVal pintCount As Integer) As String
         Dim sw As Stopwatch = Stopwatch.StartNew
         Do
@@ -27,6 +27,16 @@ Public Class RunTests
         Return frm
     End Function
 
+    ''' <summary>Runs the built exe with the argument in the folder, as a logon shortcut does, and returns its exit code.</summary>
+    Private Shared Function RunExe(ByVal pstrDir As String, ByVal pstrArgument As String) As Integer
+        Dim psi As New ProcessStartInfo("mono", """" & GetType(frmMain).Assembly.Location & """ " & pstrArgument) With {
+            .UseShellExecute = False, .WorkingDirectory = pstrDir}
+        Using prc As Process = Process.Start(psi)
+            Assert.True(prc.WaitForExit(60000))
+            Return prc.ExitCode
+        End Using
+    End Function
+
     Private Shared Sub WaitUntilClosed(ByVal pfrm As frmMain)
         Dim sw As Stopwatch = Stopwatch.StartNew
         Do Until pfrm.IsDisposed OrElse sw.ElapsedMilliseconds > 30000
@@ -39,24 +49,13 @@ Public Class RunTests
     Public Sub RunStartsTheEnabledEntriesInOrderAndExitsWithZero()
         Dim strDir As String = NewWorkFolder(Mark("A", "Program"), Mark("B", "None", "False"), Entry("C", "/no/such/command"),
                                              Mark("D", "Second;1"), Mark("E", "None"))
-        Dim psi As New ProcessStartInfo("mono", """" & GetType(frmMain).Assembly.Location & """ /run") With {
-            .UseShellExecute = False, .WorkingDirectory = strDir}
-        Using prc As Process = Process.Start(psi)
-            Assert.True(prc.WaitForExit(60000))
-            Assert.Equal(0, prc.ExitCode)
-        End Using
+        Assert.Equal(0, RunExe(strDir, "/run"))
         Assert.Equal("A D E", WaitForMarks(3))
     End Sub
 
     <Fact>
     Public Sub EmptyListClosesAndExitsWithNine()
-        Dim strDir As String = NewWorkFolder()
-        Dim psi As New ProcessStartInfo("mono", """" & GetType(frmMain).Assembly.Location & """ /RUN") With {
-            .UseShellExecute = False, .WorkingDirectory = strDir}
-        Using prc As Process = Process.Start(psi)
-            Assert.True(prc.WaitForExit(60000))
-            Assert.Equal(9, prc.ExitCode)
-        End Using
+        Assert.Equal(9, RunExe(NewWorkFolder(), "/RUN"))
     End Sub
 
     <Fact>
@@ -85,17 +84,13 @@ Public Class RunTests
             lstBusy.Add(Process.Start(New ProcessStartInfo("/bin/sh", "-c ""while :; do :; done""") With {.UseShellExecute = False}))
         Next
         Pump(2500)
-        Dim strDuringLoad As String = WaitForMarksNow()
+        Dim strDuringLoad As String = WaitForMarks(0)
         lstBusy.ForEach(Sub(p) p.Kill())
         Assert.Equal("A", strDuringLoad)
         Assert.Equal("A B", WaitForMarks(2))
         Assert.InRange(sw.ElapsedMilliseconds, 5500, 12000)
         WaitUntilClosed(frm)
     End Sub
-
-    Private Shared Function WaitForMarksNow() As String
-        Return File.ReadAllText("order.txt").Replace(vbLf, " ").Trim
-    End Function
 
     <Fact>
     Public Sub NextEndsEachKindOfWait()
@@ -122,6 +117,6 @@ Public Class RunTests
         WaitUntilClosed(frm)
         Assert.InRange(sw.ElapsedMilliseconds, 0, 5000)
         Pump(1000)
-        Assert.Equal("A", WaitForMarksNow())
+        Assert.Equal("A", WaitForMarks(0))
     End Sub
 End Class
