@@ -558,7 +558,9 @@ Public Class frmMain
                 "[" & Convert.ToString(Me.dgvStartupOrder.Rows(intIndex).Cells("Name").Value) & "]" & Chr(13) & Chr(10) & "を削除しますか？", "問い合わせ", _
                 MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) <> Windows.Forms.DialogResult.Yes Then Exit Sub
 
-            Me.dgvStartupOrder.Rows.RemoveAt(intIndex)
+            ' The entry leaves the bound table, which takes its row off the grid. Mono's grid, told to
+            ' remove a bound row itself, keeps the table and so shows the entries after it shifted.
+            DirectCast(Me.dgvStartupOrder.DataSource, DataTable).Rows.RemoveAt(intIndex)
             LSStatusUpdate(enmTab.StartupOrder, True)
         Catch ex As Exception
             clsCommon.MSShowExceptionMessage(clsCommon.genmMessageMode.Exception, ex)

@@ -65,19 +65,21 @@ Public Class EditTests
 
     <Fact>
     Public Sub DeleteAsksAndRemovesOnlyOnYes()
-        NewWorkFolder(Entry("A", "/bin/true"), Entry("B", "/bin/true"))
+        NewWorkFolder(Entry("A", "/bin/true"), Entry("B", "/bin/true"), Entry("C", "/bin/true"))
         Dim frm As frmMain = OpenMain()
         ClickCell(frm.dgvStartupOrder, 1, 1)
         Dim strAsked As String = Nothing
         AnswerNextDialog(Sub(f) strAsked = AnswerMessageBox(f, DialogResult.No))
         frm.btnStartupOrderDelete.PerformClick()
         Assert.Equal("[B]" & vbCrLf & "を削除しますか？", strAsked)
-        Assert.Equal({"A", "B"}, Names(frm))
+        Assert.Equal({"A", "B", "C"}, Names(frm))
         AnswerNextDialog(Sub(f) AnswerMessageBox(f, DialogResult.Yes))
         frm.btnStartupOrderDelete.PerformClick()
-        Assert.Equal({"A"}, Names(frm))
+        Assert.Equal({"A", "C"}, Names(frm))
         Assert.Equal("* StartupOrder", frm.tabStartupOrder.Text)
-        CloseDiscarding(frm)
+        frm.btnStartupOrderSave.PerformClick()
+        frm.Close()
+        Assert.Equal({"A", "C"}, XDocument.Load("StartupOrder.config").Root.Elements.Select(Function(x) x.Element("colName").Value))
     End Sub
 
     <Fact>

@@ -63,7 +63,8 @@ Public Class MenuTests
         Do Until File.Exists(strOpened) AndAlso File.ReadAllLines(strOpened).Length = 2 OrElse sw.ElapsedMilliseconds > 5000
             Pump(50)
         Loop
-        Assert.Equal({"mailto:support@sample-works.example", "http://www.sample-works.example/"}, File.ReadAllLines(strOpened))
+        ' The two openers run at once and may note their links in either order.
+        Assert.Equal({"http://www.sample-works.example/", "mailto:support@sample-works.example"}, File.ReadAllLines(strOpened).OrderBy(Function(s) s, StringComparer.Ordinal))
         frm.Close()
     End Sub
 
