@@ -30,6 +30,10 @@ Public Class frmMain
     Private mblnClose As Boolean = False
     
     Private mpcs As Process
+    ''' <summary>
+    ''' mpcs is checked, disposed and cleared on the UI thread and by bwRun, each under this lock.
+    ''' </summary>
+    Private ReadOnly mobjPcsLock As New Object
 #End Region
 
 #Region "ローカル関数定義"
@@ -63,11 +67,13 @@ Public Class frmMain
 
                 ' The "Program" wait blocks in WaitForExit and does not poll mblnClose, so killing
                 ' the waited program is what lets bwRun finish and the close go on.
-                If Not mpcs Is Nothing Then
-                    mpcs.Kill()
-                    mpcs.Dispose()
-                    mpcs = Nothing
-                End If
+                SyncLock mobjPcsLock
+                    If Not mpcs Is Nothing Then
+                        mpcs.Kill()
+                        mpcs.Dispose()
+                        mpcs = Nothing
+                    End If
+                End SyncLock
             End While
 
             clsCommon.HtmlHelp(0, vbNullChar, 18, 0)
@@ -173,6 +179,7 @@ Public Class frmMain
                 ' the exit code stays 9.
                 If Me.dgvStartupOrder.Rows.Count = 0 Then
                     Me.Close()
+                    Exit Sub
                 End If
 
                 LSInit(False)
@@ -287,7 +294,7 @@ Public Class frmMain
                             Select Case stasaTaikiKaijo(0)
                                 Case "None"
                                 Case "Second"
-                                    If stasaTaikiKaijo.Length > 0 Then
+                                    If stasaTaikiKaijo.Length > 1 Then
                                         Dim intSecond As Integer = 0
                                         If Integer.TryParse(stasaTaikiKaijo(1), intSecond) = True Then
                                             Me.bwRun.ReportProgress(intSecond, clsCommon.genmReportProgressMode.UpdateEndSecond)
@@ -313,7 +320,7 @@ Public Class frmMain
                                         End If
                                     End If
                                 Case "CpuSecond"
-                                    If stasaTaikiKaijo.Length > 1 Then
+                                    If stasaTaikiKaijo.Length > 2 Then
                                         Dim intCpuUsed As Integer = 0
                                         Dim intSecond As Integer = 0
                                         If Integer.TryParse(stasaTaikiKaijo(1), intCpuUsed) = True AndAlso Integer.TryParse(stasaTaikiKaijo(2), intSecond) = True Then
@@ -352,7 +359,7 @@ Public Class frmMain
                                         End If
                                     End If
                                 Case "MemSecond"
-                                    If stasaTaikiKaijo.Length > 1 Then
+                                    If stasaTaikiKaijo.Length > 2 Then
                                         Dim intMemUsed As Integer = 0
                                         Dim intSecond As Integer = 0
                                         If Integer.TryParse(stasaTaikiKaijo(1), intMemUsed) = True AndAlso Integer.TryParse(stasaTaikiKaijo(2), intSecond) = True Then
@@ -384,7 +391,7 @@ Public Class frmMain
                                         End If
                                     End If
                                 Case "CpuMemSecond"
-                                    If stasaTaikiKaijo.Length > 1 Then
+                                    If stasaTaikiKaijo.Length > 3 Then
                                         Dim intCpuUsed As Integer = 0
                                         Dim intMemUsed As Integer = 0
                                         Dim intSecond As Integer = 0
@@ -436,11 +443,13 @@ Public Class frmMain
 
                     ' mpcs is cleared after each entry, so a later Next click or close does not
                     ' act on a program already handled.
-                    If Not mpcs Is Nothing Then
-                        'プロセス解放
-                        mpcs.Dispose()
-                        mpcs = Nothing
-                    End If
+                    SyncLock mobjPcsLock
+                        If Not mpcs Is Nothing Then
+                            'プロセス解放
+                            mpcs.Dispose()
+                            mpcs = Nothing
+                        End If
+                    End SyncLock
                 End If
 
                 intRowCount += 1
@@ -591,11 +600,13 @@ Public Class frmMain
             ' this flag.
             mblnNext = True
 
-            If Not mpcs Is Nothing Then 
-                mpcs.Kill()
-                mpcs.Dispose()
-                mpcs = Nothing
-            End If
+            SyncLock mobjPcsLock
+                If Not mpcs Is Nothing Then
+                    mpcs.Kill()
+                    mpcs.Dispose()
+                    mpcs = Nothing
+                End If
+            End SyncLock
         Catch ex As Exception
             clsCommon.MSShowExceptionMessage(clsCommon.genmMessageMode.Exception, ex)
         End Try

@@ -121,7 +121,7 @@ Partial Class frmSubAbout
         '
         'hpChm
         '
-        Me.hpChm.HelpNamespace = "D:\Data\Program\VB2005\StartupOrder\StartupOrder\bin\Release\StartupOrder.chm"
+        Me.hpChm.HelpNamespace = ".\StartupOrder.chm"
         '
         'frmSubAbout
         '

@@ -424,7 +424,7 @@ Partial Class frmSubConfig
         '
         'hpChm
         '
-        Me.hpChm.HelpNamespace = "D:\Data\Program\VB2005\StartupOrder\StartupOrder\bin\Release\StartupOrder.chm"
+        Me.hpChm.HelpNamespace = ".\StartupOrder.chm"
         '
         'frmSubConfig
         '

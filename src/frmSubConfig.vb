@@ -460,10 +460,16 @@ Public Class frmSubConfig
                     Me.cbxCpuMemSecondCpu.Focus()
                     Return False
                 End If
-                If Me.nudCpuMemSecondCpu.Text = String.Empty Then
+                If Me.cbxCpuMemSecondCpu.Checked AndAlso Me.nudCpuMemSecondCpu.Text = String.Empty Then
                     'ng
                     MessageBox.Show("CPU使用率が未入力です。", "StartupOrder - エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
                     Me.nudCpuMemSecondCpu.Focus()
+                    Return False
+                End If
+                If Me.cbxCpuMemSecondMem.Checked AndAlso Me.nudCpuMemSecondMem.Text = String.Empty Then
+                    'ng
+                    MessageBox.Show("メモリ使用率が未入力です。", "StartupOrder - エラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
+                    Me.nudCpuMemSecondMem.Focus()
                     Return False
                 End If
                 If Me.nudCpuMemSecond.Text = String.Empty Then
@@ -541,6 +547,8 @@ Public Class frmSubConfig
             '入力されている値
             If String.IsNullOrEmpty(pstrBeforeFileName) = False Then ccolFileNames.Add(pstrBeforeFileName)
         End If
+        'リソース解放
+        copfOpenFile.Dispose()
 
         Return ccolFileNames
     End Function
@@ -588,6 +596,8 @@ Public Class frmSubConfig
             'ngの場合
             cstrReturnText = pstrBeforeFolderName
         End If
+        'リソース解放
+        copfFolder.Dispose()
 
         Return cstrReturnText
     End Function
