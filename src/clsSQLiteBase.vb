@@ -10,7 +10,7 @@ Public MustInherit Class clsSQLiteBase : Implements IDisposable
     Public Sub New(ByVal pstrDataSource As String)
         mstrDataSource = pstrDataSource
     End Sub
-#Region "classes2"
+#Region " IDisposable Support "
     ''' <summary>Dispose用フラグ</summary>
     Private disposedValue As Boolean = False
     ''' <summary>Disposeメソッド</summary>
@@ -28,7 +28,7 @@ Public MustInherit Class clsSQLiteBase : Implements IDisposable
         GC.SuppressFinalize(Me)
     End Sub
 #End Region
-#Region "functions3"
+#Region "データベース操作"
     ''' <summary>データベース接続をオープン</summary>
     ''' <returns>成否</returns>
     Protected Function MFOpen() As Boolean
@@ -109,7 +109,7 @@ Public MustInherit Class clsSQLiteBase : Implements IDisposable
             mtrn = Nothing
         End Try
     End Function
-#Region "auto functions3"
+#Region "自動実行"
     ''' <summary>選択SQL用クエリ実行を自動で行う</summary>
     ''' <param name="pclsSQL">SQL実行クラス</param>
     ''' <returns>結果テーブル</returns>
@@ -479,12 +479,12 @@ Public MustInherit Class clsSQLiteBase : Implements IDisposable
 #End Region
 #End Region
 #End Region
-#Region "classes3"
+#Region "テーブル情報クラス"
     ''' <summary>テーブル情報DB管理クラス</summary>
     Public Class clsTableInfo : Implements IDisposable
         Public mstrTableName As String = String.Empty
         Public mdicColumns As New Dictionary(Of String, clsColumnInfo)
-#Region "classes4"
+#Region " IDisposable Support "
         ''' <summary>Dispose用フラグ</summary>
         Private disposedValue As Boolean = False
         ''' <summary>Disposeメソッド</summary>
@@ -509,7 +509,7 @@ Public MustInherit Class clsSQLiteBase : Implements IDisposable
             GC.SuppressFinalize(Me)
         End Sub
 #End Region
-#Region "classes5"
+#Region "カラム情報クラス"
         Public Class clsColumnInfo
             Public mstrShName As String = String.Empty
             Public mstrDbType As String = String.Empty
@@ -530,7 +530,7 @@ Public MustInherit Class clsSQLiteBase : Implements IDisposable
             Public mstrTrueValue As String = Convert.ToString(1)
         End Class
 #End Region
-#Region "classes6"
+#Region "カラム型クラス"
         ''' <summary>
         ''' These are the type names written into CREATE TABLE; the BLOB check in the delete and
         ''' select builders compares against the same text.
@@ -546,7 +546,7 @@ Public MustInherit Class clsSQLiteBase : Implements IDisposable
 #End Region
     End Class
 #End Region
-#Region "classes7"
+#Region "SQL実行クラス"
     ''' <summary>SQLiteへの要求を自動で行うための入力値内容及び出力値格納場所を定義</summary>
     Public Class clsSQL : Implements IDisposable
         ''' <summary>SQL文</summary>
@@ -555,7 +555,7 @@ Public MustInherit Class clsSQLiteBase : Implements IDisposable
         Public mdicParameter As New Dictionary(Of String, String)
         ''' <summary>パラメータ</summary>
         Public mdicParameterBlob As New Dictionary(Of String, Byte())
-#Region "classes8"
+#Region " IDisposable Support "
         ''' <summary>Dispose用フラグ</summary>
         Private disposedValue As Boolean = False
         ''' <summary>Disposeメソッド</summary>
@@ -586,7 +586,7 @@ Public MustInherit Class clsSQLiteBase : Implements IDisposable
 #End Region
     End Class
 #End Region
-#Region "enums"
+#Region "列挙型"
     ''' <summary>
     ''' Values are fixed at 0 and 1.
     ''' </summary>
