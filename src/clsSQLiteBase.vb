@@ -536,7 +536,7 @@ Public MustInherit Class clsSQLiteBase : Implements IDisposable
         ''' select builders compares against the same text.
         ''' </summary>
         Public Class clsDbColumnType
-            Public Const mcstrNullL As String = "NULL"
+            Public Const mcstrNull As String = "NULL"
             Public Const mcstrInteger As String = "INTEGER"
             Public Const mcstrReal As String = "REAL"
             Public Const mcstrText As String = "TEXT"

@@ -26,7 +26,7 @@ Public Class clsSQLiteStartupOrder
     ''' </summary>
     Public Class clsTableColumnStartupOrder
 
-        Public Const IdColumn As String = "ID"
+        Public Const mcstrId As String = "ID"
         Public Const mcstrIdHeaderText As String = ""
 
         Public Const mcstrCheck As String = "Check"
@@ -56,8 +56,6 @@ Public Class clsSQLiteStartupOrder
         Public mdicSetDataGridViewValue As Dictionary(Of String, Object)
 
         Public Sub New()
-            mdicSetDataGridViewValue = New Dictionary(Of String, Object)
-
             mdicSetDataGridViewValue = New Dictionary(Of String, Object)
             ' A new entry starts enabled, and every other column starts as empty text. The keys
             ' use the same constants as the column names so they line up with the grid cells.
@@ -344,15 +342,13 @@ Public Class clsSQLiteStartupOrder
         Next
 
         '作成されるXMLファイルの文字コードをUTF-8に指定
-        Using firstxmlTextWriter As New XmlTextWriter(".\StartupOrder.config", Text.Encoding.UTF8)
+        Using lxmlTextWriter As New XmlTextWriter(".\StartupOrder.config", Text.Encoding.UTF8)
             'インデントをつける
-            firstxmlTextWriter.Formatting = System.Xml.Formatting.Indented
+            lxmlTextWriter.Formatting = System.Xml.Formatting.Indented
 
-            firstxmlTextWriter.WriteStartDocument()
-            ldtTable.WriteXml(firstxmlTextWriter)
-            firstxmlTextWriter.WriteEndDocument()
-
-            Dim dt As DataTable = ldtTable.Clone()
+            lxmlTextWriter.WriteStartDocument()
+            ldtTable.WriteXml(lxmlTextWriter)
+            lxmlTextWriter.WriteEndDocument()
         End Using
         Return True
 
@@ -379,7 +375,7 @@ Public Class clsSQLiteStartupOrder
         With lclsColumnInfoID
             ' ID is the primary key. It stays out of view: it is not visible, it is read-only, and
             ' its header is empty.
-            .mstrShName = clsTableColumnStartupOrder.IdColumn
+            .mstrShName = clsTableColumnStartupOrder.mcstrId
             .mstrDbType = "INTEGER"
             .mintDbLength = 0
             .mstrDefaultValue = String.Empty
@@ -448,10 +444,8 @@ Public Class clsSQLiteStartupOrder
         pclsTableInfo.mdicColumns.Add(lclsColumnInfoName.mstrShName, lclsColumnInfoName)
 
 
-        Dim lclsColumnInfoWorkFolder As New clsTableInfo.clsColumnInfo
-        With lclsColumnInfoWorkFolder
-            ' The variable name says WorkFolder, but this entry defines the Command column. Go by
-            ' mstrShName, not the variable name.
+        Dim lclsColumnInfoCommand As New clsTableInfo.clsColumnInfo
+        With lclsColumnInfoCommand
             .mstrShName = clsTableColumnStartupOrder.mcstrCommand
             .mstrDbType = "TEXT"
             .mintDbLength = 0
@@ -469,12 +463,11 @@ Public Class clsSQLiteStartupOrder
             .mblnDgvTaisyo = True
         End With
 
-        pclsTableInfo.mdicColumns.Add(lclsColumnInfoWorkFolder.mstrShName, lclsColumnInfoWorkFolder)
+        pclsTableInfo.mdicColumns.Add(lclsColumnInfoCommand.mstrShName, lclsColumnInfoCommand)
 
 
-        Dim lclsColumnInfoParameter As New clsTableInfo.clsColumnInfo
-        With lclsColumnInfoParameter
-            ' This entry defines the WorkFolder column.
+        Dim lclsColumnInfoWorkFolder As New clsTableInfo.clsColumnInfo
+        With lclsColumnInfoWorkFolder
             .mstrShName = clsTableColumnStartupOrder.mcstrWorkFolder
             .mstrDbType = "TEXT"
             .mintDbLength = 0
@@ -492,11 +485,10 @@ Public Class clsSQLiteStartupOrder
             .mblnDgvTaisyo = True
         End With
 
-        pclsTableInfo.mdicColumns.Add(lclsColumnInfoParameter.mstrShName, lclsColumnInfoParameter)
+        pclsTableInfo.mdicColumns.Add(lclsColumnInfoWorkFolder.mstrShName, lclsColumnInfoWorkFolder)
 
-        Dim lclsColumnInfoStarupSize As New clsTableInfo.clsColumnInfo
-        With lclsColumnInfoStarupSize
-            ' This entry defines the Parameter column.
+        Dim lclsColumnInfoParameter As New clsTableInfo.clsColumnInfo
+        With lclsColumnInfoParameter
             .mstrShName = clsTableColumnStartupOrder.mcstrParameter
             .mstrDbType = "TEXT"
             .mintDbLength = 0
@@ -514,12 +506,11 @@ Public Class clsSQLiteStartupOrder
             .mblnDgvTaisyo = True
         End With
 
-        pclsTableInfo.mdicColumns.Add(lclsColumnInfoStarupSize.mstrShName, lclsColumnInfoStarupSize)
+        pclsTableInfo.mdicColumns.Add(lclsColumnInfoParameter.mstrShName, lclsColumnInfoParameter)
 
 
-        Dim lclsColumnInfoStarupExe As New clsTableInfo.clsColumnInfo
-        With lclsColumnInfoStarupExe
-            ' This entry defines the WindowSize column.
+        Dim lclsColumnInfoWindowSize As New clsTableInfo.clsColumnInfo
+        With lclsColumnInfoWindowSize
             .mstrShName = clsTableColumnStartupOrder.mcstrWindowSize
             .mstrDbType = "TEXT"
             .mintDbLength = 0
@@ -537,10 +528,10 @@ Public Class clsSQLiteStartupOrder
             .mblnDgvTaisyo = True
         End With
 
-        pclsTableInfo.mdicColumns.Add(lclsColumnInfoStarupExe.mstrShName, lclsColumnInfoStarupExe)
+        pclsTableInfo.mdicColumns.Add(lclsColumnInfoWindowSize.mstrShName, lclsColumnInfoWindowSize)
 
-        Dim lclsColumnInfoStarupRunAs As New clsTableInfo.clsColumnInfo
-        With lclsColumnInfoStarupRunAs
+        Dim lclsColumnInfoRunAs As New clsTableInfo.clsColumnInfo
+        With lclsColumnInfoRunAs
             .mstrShName = clsTableColumnStartupOrder.mcstrRunAs
             .mstrDbType = "TEXT"
             .mintDbLength = 0
@@ -559,7 +550,7 @@ Public Class clsSQLiteStartupOrder
             .mblnDgvTaisyo = True
         End With
 
-        pclsTableInfo.mdicColumns.Add(lclsColumnInfoStarupRunAs.mstrShName, lclsColumnInfoStarupRunAs)
+        pclsTableInfo.mdicColumns.Add(lclsColumnInfoRunAs.mstrShName, lclsColumnInfoRunAs)
 
         Dim lclsColumnInfoTaikiKaijo As New clsTableInfo.clsColumnInfo
         With lclsColumnInfoTaikiKaijo
