@@ -19,7 +19,7 @@ Public Class frmMain
     ''' This relative path, like the config and help file paths, resolves against the current
     ''' directory, not the program folder.
     ''' </summary>
-    Private mclsSQLite As New clsSQLiteStartupOrder(".\StartupOrder.sqlite3")
+    Private mclsSQLite As New clsSQLiteStartupOrder(clsSQLiteStartupOrder.mcstrDataBasePath)
     Private mblnLoadEnd As Boolean = False
     ''' <summary>
     ''' mblnNext and mblnClose are written on the UI thread and polled by the worker loops.
@@ -238,8 +238,8 @@ Public Class frmMain
     Private Sub bwRun_ProgressChanged(ByVal sender As Object, ByVal e As System.ComponentModel.ProgressChangedEventArgs) Handles bwRun.ProgressChanged
         ' UserState selects how ProgressPercentage is read: as a grid row index or as remaining
         ' seconds.
-        Dim modeReportProgressMode As clsCommon.genmReportProgressMode = CType(Convert.ToInt32(e.UserState), clsCommon.genmReportProgressMode)
-        Select Case modeReportProgressMode
+        Dim enmReportProgressMode As clsCommon.genmReportProgressMode = CType(Convert.ToInt32(e.UserState), clsCommon.genmReportProgressMode)
+        Select Case enmReportProgressMode
             Case clsCommon.genmReportProgressMode.UpdateRowSelected
                 Me.dgvStartupOrder.ClearSelection()
                 Me.dgvStartupOrder.Rows(e.ProgressPercentage).Selected = True
@@ -280,8 +280,8 @@ Public Class frmMain
                     ' The wait setting is "kind;value;value...". For example "CpuSecond;20;10"
                     ' means CPU at or below 20% for 10 s, and "CpuMemSecond;20;50;10" adds a
                     ' memory limit of 50%.
-                    Dim stasaTaikiKaijo() As String = Split(Convert.ToString(drvRow.Cells("TaikiKaijo").Value), ";")
-                    Select Case stasaTaikiKaijo(0)
+                    Dim straTaikiKaijo() As String = Split(Convert.ToString(drvRow.Cells("TaikiKaijo").Value), ";")
+                    Select Case straTaikiKaijo(0)
                         Case "Program"
                             ' mpcs is set only for "Program", so that btnNext or closing can kill
                             ' this program to end the wait.
@@ -291,24 +291,24 @@ Public Class frmMain
                             ' This resets the flag before each timed or manual wait, so a Next
                             ' click made during an earlier entry does not skip this one.
                             mblnNext = False
-                            Select Case stasaTaikiKaijo(0)
+                            Select Case straTaikiKaijo(0)
                                 Case "None"
                                 Case "Second"
-                                    If stasaTaikiKaijo.Length > 1 Then
+                                    If straTaikiKaijo.Length > 1 Then
                                         Dim intSecond As Integer = 0
-                                        If Integer.TryParse(stasaTaikiKaijo(1), intSecond) = True Then
+                                        If Integer.TryParse(straTaikiKaijo(1), intSecond) = True Then
                                             Me.bwRun.ReportProgress(intSecond, clsCommon.genmReportProgressMode.UpdateEndSecond)
 
                                             Dim datStart As Date = Now
-                                            Dim spos As TimeSpan
+                                            Dim tspElapsed As TimeSpan
                                             Do
-                                                spos = Now - datStart
+                                                tspElapsed = Now - datStart
                                                 ' Convert.ToInt32 rounds half to even. 10 s minus
                                                 ' 2.5 s elapsed shows 8, and the value can reach 0
                                                 ' or a small negative on the last pass.
-                                                Me.bwRun.ReportProgress(Convert.ToInt32(intSecond - spos.TotalSeconds), clsCommon.genmReportProgressMode.UpdateEndSecond)
+                                                Me.bwRun.ReportProgress(Convert.ToInt32(intSecond - tspElapsed.TotalSeconds), clsCommon.genmReportProgressMode.UpdateEndSecond)
 
-                                                If spos.TotalSeconds >= intSecond OrElse mblnNext OrElse mblnClose Then
+                                                If tspElapsed.TotalSeconds >= intSecond OrElse mblnNext OrElse mblnClose Then
                                                     ' Exit Select leaves only the wait Select, so
                                                     ' handles are still released below.
                                                     Exit Select
@@ -320,29 +320,29 @@ Public Class frmMain
                                         End If
                                     End If
                                 Case "CpuSecond"
-                                    If stasaTaikiKaijo.Length > 2 Then
+                                    If straTaikiKaijo.Length > 2 Then
                                         Dim intCpuUsed As Integer = 0
                                         Dim intSecond As Integer = 0
-                                        If Integer.TryParse(stasaTaikiKaijo(1), intCpuUsed) = True AndAlso Integer.TryParse(stasaTaikiKaijo(2), intSecond) = True Then
+                                        If Integer.TryParse(straTaikiKaijo(1), intCpuUsed) = True AndAlso Integer.TryParse(straTaikiKaijo(2), intSecond) = True Then
                                             Me.bwRun.ReportProgress(intSecond, clsCommon.genmReportProgressMode.UpdateEndSecond)
 
                                             Dim datStart As Date = Now
-                                            Dim spos As TimeSpan
+                                            Dim tspElapsed As TimeSpan
                                             Do
-                                                ' spos starts at zero, so the first report shows the
-                                                ' full count. It only advances while usage stays
+                                                ' tspElapsed starts at zero, so the first report shows
+                                                ' the full count. It only advances while usage stays
                                                 ' under the limit.
-                                                Me.bwRun.ReportProgress(Convert.ToInt32(intSecond - spos.TotalSeconds), clsCommon.genmReportProgressMode.UpdateEndSecond)
+                                                Me.bwRun.ReportProgress(Convert.ToInt32(intSecond - tspElapsed.TotalSeconds), clsCommon.genmReportProgressMode.UpdateEndSecond)
 
                                                 '指定の使用率以下の場合は
                                                 If Convert.ToInt32(Me.lblCpuUsedValue.Text) <= intCpuUsed Then
                                                     '現在の処理終了時間まで
-                                                    spos = Now - datStart
+                                                    tspElapsed = Now - datStart
                                                     ' Only unbroken time at or below the limit counts.
                                                     ' Any sample above it restarts the timer. With
                                                     ' "CpuSecond;20;10", 6 s at 15% and then one sample
                                                     ' at 40% starts the 10 s count again.
-                                                    If spos.TotalSeconds >= intSecond Then Exit Select
+                                                    If tspElapsed.TotalSeconds >= intSecond Then Exit Select
                                                 Else
                                                     '実行した時間が高使用率の場合、秒をセット
                                                     datStart = Now
@@ -359,22 +359,22 @@ Public Class frmMain
                                         End If
                                     End If
                                 Case "MemSecond"
-                                    If stasaTaikiKaijo.Length > 2 Then
+                                    If straTaikiKaijo.Length > 2 Then
                                         Dim intMemUsed As Integer = 0
                                         Dim intSecond As Integer = 0
-                                        If Integer.TryParse(stasaTaikiKaijo(1), intMemUsed) = True AndAlso Integer.TryParse(stasaTaikiKaijo(2), intSecond) = True Then
+                                        If Integer.TryParse(straTaikiKaijo(1), intMemUsed) = True AndAlso Integer.TryParse(straTaikiKaijo(2), intSecond) = True Then
                                             Me.bwRun.ReportProgress(intSecond, clsCommon.genmReportProgressMode.UpdateEndSecond)
 
                                             Dim datStart As Date = Now
-                                            Dim spos As TimeSpan
+                                            Dim tspElapsed As TimeSpan
                                             Do
-                                                Me.bwRun.ReportProgress(Convert.ToInt32(intSecond - spos.TotalSeconds), clsCommon.genmReportProgressMode.UpdateEndSecond)
+                                                Me.bwRun.ReportProgress(Convert.ToInt32(intSecond - tspElapsed.TotalSeconds), clsCommon.genmReportProgressMode.UpdateEndSecond)
 
                                                 '指定の使用率以下の場合は
                                                 If Convert.ToInt32(Me.lblMemUsedValue.Text) <= intMemUsed Then
                                                     '現在の処理終了時間まで
-                                                    spos = Now - datStart
-                                                    If spos.TotalSeconds >= intSecond Then Exit Select
+                                                    tspElapsed = Now - datStart
+                                                    If tspElapsed.TotalSeconds >= intSecond Then Exit Select
                                                 Else
                                                     '実行した時間が高使用率の場合、秒をセット
                                                     datStart = Now
@@ -391,25 +391,25 @@ Public Class frmMain
                                         End If
                                     End If
                                 Case "CpuMemSecond"
-                                    If stasaTaikiKaijo.Length > 3 Then
+                                    If straTaikiKaijo.Length > 3 Then
                                         Dim intCpuUsed As Integer = 0
                                         Dim intMemUsed As Integer = 0
                                         Dim intSecond As Integer = 0
-                                        If Integer.TryParse(stasaTaikiKaijo(1), intCpuUsed) = True AndAlso Integer.TryParse(stasaTaikiKaijo(2), intMemUsed) = True AndAlso _
-                                            Integer.TryParse(stasaTaikiKaijo(3), intSecond) = True Then
+                                        If Integer.TryParse(straTaikiKaijo(1), intCpuUsed) = True AndAlso Integer.TryParse(straTaikiKaijo(2), intMemUsed) = True AndAlso _
+                                            Integer.TryParse(straTaikiKaijo(3), intSecond) = True Then
 
                                             Me.bwRun.ReportProgress(intSecond, clsCommon.genmReportProgressMode.UpdateEndSecond)
 
                                             Dim datStart As Date = Now
-                                            Dim spos As TimeSpan
+                                            Dim tspElapsed As TimeSpan
                                             Do
-                                                Me.bwRun.ReportProgress(Convert.ToInt32(intSecond - spos.TotalSeconds), clsCommon.genmReportProgressMode.UpdateEndSecond)
+                                                Me.bwRun.ReportProgress(Convert.ToInt32(intSecond - tspElapsed.TotalSeconds), clsCommon.genmReportProgressMode.UpdateEndSecond)
 
                                                 '指定の使用率以下の場合は
                                                 If Convert.ToInt32(Me.lblCpuUsedValue.Text) <= intCpuUsed AndAlso Convert.ToInt32(Me.lblMemUsedValue.Text) <= intMemUsed Then
                                                     '現在の処理終了時間まで
-                                                    spos = Now - datStart
-                                                    If spos.TotalSeconds >= intSecond Then Exit Select
+                                                    tspElapsed = Now - datStart
+                                                    If tspElapsed.TotalSeconds >= intSecond Then Exit Select
                                                 Else
                                                     '実行した時間が高使用率の場合、秒をセット
                                                     datStart = Now
@@ -509,8 +509,8 @@ Public Class frmMain
         Try
             Using frmSubStartupOrderConfig As New frmSubConfig
                 ' A fresh column object supplies the default values for a new entry.
-                Dim mclsSQLiteTmp As New clsSQLiteStartupOrder.clsTableColumnStartupOrder
-                frmSubStartupOrderConfig.MPValues = mclsSQLiteTmp.mdicSetDataGridViewValue
+                Dim clsTableColumn As New clsSQLiteStartupOrder.clsTableColumnStartupOrder
+                frmSubStartupOrderConfig.MPValues = clsTableColumn.mdicSetDataGridViewValue
 
                 If frmSubStartupOrderConfig.IsDisposed = False Then
                     If frmSubStartupOrderConfig.ShowDialog(Me) = DialogResult.OK Then
@@ -532,16 +532,16 @@ Public Class frmMain
 
             Using frmSubStartupOrderConfig As New frmSubConfig
                 With Me.dgvStartupOrder.Rows(intIndex)
-                    Dim mclsSQLiteTmp As New clsSQLiteStartupOrder.clsTableColumnStartupOrder
-                    mclsSQLiteTmp.mdicSetDataGridViewValue.Item("Name") = Convert.ToString(.Cells("Name").Value)
-                    mclsSQLiteTmp.mdicSetDataGridViewValue.Item("Command") = Convert.ToString(.Cells("Command").Value)
-                    mclsSQLiteTmp.mdicSetDataGridViewValue.Item("WorkFolder") = Convert.ToString(.Cells("WorkFolder").Value)
-                    mclsSQLiteTmp.mdicSetDataGridViewValue.Item("Parameter") = Convert.ToString(.Cells("Parameter").Value)
-                    mclsSQLiteTmp.mdicSetDataGridViewValue.Item("WindowSize") = Convert.ToString(.Cells("WindowSize").Value)
-                    mclsSQLiteTmp.mdicSetDataGridViewValue.Item("RunAs") = Convert.ToString(.Cells("RunAs").Value)
-                    mclsSQLiteTmp.mdicSetDataGridViewValue.Item("TaikiKaijo") = Convert.ToString(.Cells("TaikiKaijo").Value)
+                    Dim clsTableColumn As New clsSQLiteStartupOrder.clsTableColumnStartupOrder
+                    clsTableColumn.mdicSetDataGridViewValue.Item("Name") = Convert.ToString(.Cells("Name").Value)
+                    clsTableColumn.mdicSetDataGridViewValue.Item("Command") = Convert.ToString(.Cells("Command").Value)
+                    clsTableColumn.mdicSetDataGridViewValue.Item("WorkFolder") = Convert.ToString(.Cells("WorkFolder").Value)
+                    clsTableColumn.mdicSetDataGridViewValue.Item("Parameter") = Convert.ToString(.Cells("Parameter").Value)
+                    clsTableColumn.mdicSetDataGridViewValue.Item("WindowSize") = Convert.ToString(.Cells("WindowSize").Value)
+                    clsTableColumn.mdicSetDataGridViewValue.Item("RunAs") = Convert.ToString(.Cells("RunAs").Value)
+                    clsTableColumn.mdicSetDataGridViewValue.Item("TaikiKaijo") = Convert.ToString(.Cells("TaikiKaijo").Value)
 
-                    frmSubStartupOrderConfig.MPValues = mclsSQLiteTmp.mdicSetDataGridViewValue
+                    frmSubStartupOrderConfig.MPValues = clsTableColumn.mdicSetDataGridViewValue
                 End With
 
                 If frmSubStartupOrderConfig.IsDisposed = False Then
@@ -636,7 +636,7 @@ Public Class frmMain
         End Try
     End Sub
 
-    Private Sub dgvStartup_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) _
+    Private Sub dgvStartupOrder_CellValueChanged(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) _
     Handles dgvStartupOrder.CellValueChanged
         Try
             ' mblnLoadEnd is set only in Shown, so cell values written during Load do not mark the
