@@ -285,8 +285,8 @@ Public Class frmSubConfig
         strFiles = CType(e.Data.GetData(DataFormats.FileDrop, False), String())
         ' Only the first dropped path is used; if it is not an existing file, the text is left as
         ' it was.
-        If System.IO.File.Exists(strFiles(0).ToString) Then
-            Me.txtCommand.Text = strFiles(0).ToString
+        If System.IO.File.Exists(strFiles(0)) Then
+            Me.txtCommand.Text = strFiles(0)
         End If
     End Sub
 
@@ -324,8 +324,8 @@ Public Class frmSubConfig
         strFiles = CType(e.Data.GetData(DataFormats.FileDrop, False), String())
         ' Only the first dropped path is used; if it is not an existing directory, the text is
         ' left as it was.
-        If System.IO.Directory.Exists(strFiles(0).ToString) Then
-            Me.txtWorkFolder.Text = strFiles(0).ToString
+        If System.IO.Directory.Exists(strFiles(0)) Then
+            Me.txtWorkFolder.Text = strFiles(0)
         End If
     End Sub
 
